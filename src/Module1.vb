@@ -14,13 +14,13 @@ Module Module1
 
     Public Sub calculate()
         Select Case Form1.oper
-            Case "+"c
+            Case "+"
                 Form1.TextBox1.Text = Form1.value1 + Val(Form1.TextBox1.Text)
-            Case "-"c
+            Case "-"
                 Form1.TextBox1.Text = Form1.value1 - Val(Form1.TextBox1.Text)
-            Case "x"c
+            Case "x"
                 Form1.TextBox1.Text = Form1.value1 * Val(Form1.TextBox1.Text)
-            Case "/"c
+            Case "/"
                 ' Val returns Double, so dividing by zero shows Infinity or NaN instead of
                 ' throwing.
                 Form1.TextBox1.Text = Form1.value1 / Val(Form1.TextBox1.Text)
